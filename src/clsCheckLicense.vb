@@ -166,21 +166,21 @@ Public Class clsCheckLicense
             If GetLicenseInformationFromDatabase() = True Then
                 pExpirationDate = _ValidTo
                 If _ValidTo < Today Then
-                    _LicenseState = CInt(ThisAddView.MenuTools.LicenseState.Invalid)
+                    _LicenseState = CInt(enLicenseState.NotValid)
                     _LicenseError = "Die Demo-Lizenz ist nur bis zum % gültig.".Replace("%", pExpirationDate.ToShortDateString)
                 Else
                     If String.IsNullOrEmpty(_Licensee) = False Then
-                        _LicenseState = CInt(ThisAddView.MenuTools.LicenseState.Valid)
+                        _LicenseState = CInt(enLicenseState.Valid)
                         pLicenseeName = _Licensee
                         pLicenseeCity = _City
                     Else
-                        _LicenseState = CInt(ThisAddView.MenuTools.LicenseState.Demo)
+                        _LicenseState = CInt(enLicenseState.Demo)
 
                     End If
 
                 End If
             Else
-                _LicenseState = CInt(ThisAddView.MenuTools.LicenseState.Invalid)
+                _LicenseState = CInt(enLicenseState.NotValid)
                 _LicenseError = "Die Gültigkeit der Lizenz konnte nicht geprüft werden."
             End If
 
@@ -189,7 +189,7 @@ Public Class clsCheckLicense
             Throw New Exception(ex.Message)
         Finally
             If Result = False Then
-                _LicenseState = CInt(ThisAddView.MenuTools.LicenseState.Invalid)
+                _LicenseState = CInt(enLicenseState.NotValid)
                 _LicenseError = "Die Lizenz ist ungültig."
             End If
         End Try
@@ -457,28 +457,28 @@ Public Class clsCheckLicense
                 If Integer.TryParse(_LicenseVersion, Version) = True Then
                     If Version >= 105 Then
                         If _ValidTo >= Today Then
-                            _LicenseState = CInt(ThisAddView.MenuTools.LicenseState.Valid)
+                            _LicenseState = CInt(enLicenseState.Valid)
                             SetLicenseInfo()
                         Else
                             _LicenseError = String.Format("Die Demo-Lizenz ist nur bis zum {0} gültig.", _ValidTo.ToShortDateString)
-                            _LicenseState = CInt(ThisAddView.MenuTools.LicenseState.Invalid)
+                            _LicenseState = CInt(enLicenseState.NotValid)
                         End If
                     Else
-                        _LicenseState = CInt(ThisAddView.MenuTools.LicenseState.Invalid)
+                        _LicenseState = CInt(enLicenseState.NotValid)
                         _LicenseError = String.Format("Die Lizenz ist nur bis zur Version {0} gültig.", Version.ToString)
                     End If
                 End If
             Else
                 pExpirationDate = _ValidTo
                 If _ValidTo < Today Then
-                    _LicenseState = CInt(ThisAddView.MenuTools.LicenseState.Invalid)
+                    _LicenseState = CInt(enLicenseState.NotValid)
                     _LicenseError = String.Format("Die Demo-Lizenz ist nur bis zum {0} gültig.", _ValidTo.ToShortDateString)
                 Else
-                    _LicenseState = CInt(ThisAddView.MenuTools.LicenseState.Demo)
+                    _LicenseState = CInt(enLicenseState.Demo)
                 End If
             End If
         Else
-            _LicenseState = CInt(ThisAddView.MenuTools.LicenseState.Invalid)
+            _LicenseState = CInt(enLicenseState.NotValid)
             _LicenseError = "Die Lizenz ist ungültig."
         End If
 
