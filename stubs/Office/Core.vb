@@ -8,7 +8,6 @@ Namespace Microsoft.Office.Core
     End Interface
 
     Public Interface IRibbonUI
-        Sub Invalidate()
     End Interface
 
     Public Interface IRibbonControl
