@@ -23,7 +23,7 @@ Public Class RibbonBar
         If Ribbon Is Nothing Then Return
         Markup = XDocument.Parse(Ribbon.GetCustomUI(RibbonID))
         Ns = Markup.Root.Name.Namespace
-        If Markup.Root.Attribute("onLoad") IsNot Nothing Then Invoke(Markup.Root.Attribute("onLoad").Value, Me)
+        If Markup.Root.Attribute("onLoad") IsNot Nothing Then CallBack(Markup.Root.Attribute("onLoad").Value, Me)
         For Each Element As XElement In Markup.Descendants(Ns + "button")
             Controls.Add(CreateButton(Element))
         Next
@@ -37,16 +37,16 @@ Public Class RibbonBar
         If Element.Attribute("getImage") IsNot Nothing Then
             ' Mono has no COM pictures, so the call fails here and the button keeps no image.
             Try
-                Invoke(Element.Attribute("getImage").Value, Control)
+                CallBack(Element.Attribute("getImage").Value, Control)
             Catch ex As TargetInvocationException
             End Try
         End If
-        AddHandler Btn.Click, Sub() Invoke(OnAction, Control)
+        AddHandler Btn.Click, Sub() CallBack(OnAction, Control)
         Return Btn
     End Function
 
-    Private Function Invoke(ByVal Callback As String, ByVal Argument As Object) As Object
-        Return _Ribbon.GetType().GetMethod(Callback).Invoke(_Ribbon, New Object() {Argument})
+    Private Function CallBack(ByVal Name As String, ByVal Argument As Object) As Object
+        Return _Ribbon.GetType().GetMethod(Name).Invoke(_Ribbon, New Object() {Argument})
     End Function
 
 End Class
