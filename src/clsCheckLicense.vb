@@ -133,6 +133,7 @@ Public Class clsCheckLicense
 
 
     Public Sub New()
+        _LicenseFile = GetLicenseFile()
     End Sub
 
     Private Function GetLicenseFile() As String

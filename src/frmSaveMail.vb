@@ -493,7 +493,7 @@ Public Class frmSaveMail
             Me.tboOrdnerEmail.Text = GetDirectory(_WithEmailDomain, _OrdnerEmail, True)
             If _EmailWithAttachment Then
                 If _WithAttachment Then
-                    Me.tboOrdnerAnlage.Text = GetDirectory(_WithEmailDomain, _OrdnerAnlage, False, 0)
+                    Me.tboOrdnerAnlage.Text = GetDirectory(_WithEmailDomainAttachment, _OrdnerAnlage, False, 0)
                 Else
                     Me.tboOrdnerAnlage.Text = Me.tboOrdnerEmail.Text
                 End If
@@ -504,7 +504,7 @@ Public Class frmSaveMail
             End If
             If _EmailWithAttachment Then
                 If _WithAttachment Then
-                    Me.tboOrdnerAnlage.Text = GetDirectory(_WithEmailDomain, _OrdnerAnlage, False, 0)
+                    Me.tboOrdnerAnlage.Text = GetDirectory(_WithEmailDomainAttachment, _OrdnerAnlage, False, 0)
                 Else
                     Me.tboOrdnerAnlage.Text = Me.tboOrdnerEmail.Text
                 End If
@@ -915,7 +915,7 @@ Public Class frmSaveMail
             GetDomains()
             Me.tboOrdnerEmail.Text = GetDirectory(_WithEmailDomain, _OrdnerEmail, True)
             If _WithAttachment Then
-                Me.tboOrdnerAnlage.Text = GetDirectory(_WithEmailDomain, _OrdnerAnlage, False, 0)
+                Me.tboOrdnerAnlage.Text = GetDirectory(_WithEmailDomainAttachment, _OrdnerAnlage, False, 0)
             End If
             Me.btnVarious.Visible = False
         End If

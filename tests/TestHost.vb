@@ -94,3 +94,23 @@ Friend Module TestHost
     End Sub
 
 End Module
+
+Friend Module TestData
+
+    Friend Const cAreaHeader As String = "Bereichsname;Ordner;Muster Dateiname;E-Mail-Domäne;Ausdruck;Suchbereich;Anlage_Speichern;E-Mail_Domäne_Anlage;Ordner_Anlage"
+
+    ''' <summary>Writes SaveMail.txt with these area lines and points the setting "Konfiguration" at it.</summary>
+    Friend Sub UseAreas(ParamArray Lines As String())
+        Dim Filename As String = Path.Combine(NewFolder(), pcConfigurationFile)
+        File.WriteAllLines(Filename, {cAreaHeader}.Concat(Lines))
+        clsFunctions.WriteVBSettings(pcRegistryKeyConfiguration, Filename)
+    End Sub
+
+    ''' <summary>Writes EMailDomain.txt with these "name;folder" lines and points the setting "Domains" at it.</summary>
+    Friend Sub UseDomains(ParamArray Lines As String())
+        Dim Filename As String = Path.Combine(NewFolder(), pcDomainFile)
+        File.WriteAllLines(Filename, {"Domänenname;Ordner"}.Concat(Lines))
+        clsFunctions.WriteVBSettings(pcRegistryKeyDomain, Filename)
+    End Sub
+
+End Module
