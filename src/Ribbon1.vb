@@ -179,7 +179,7 @@ Public Class Ribbon1
 
     End Sub
 
-    Private Sub OpenFormSaveMail(ByVal IntelliMail As Boolean)
+    Friend Shared Sub OpenFormSaveMail(ByVal IntelliMail As Boolean)
         Dim frmLocal As frmSaveMail
 
         frmLocal = New frmSaveMail()

@@ -36,20 +36,8 @@ Public NotInheritable Class ThisAddIn
     ''' from an inspector.
     ''' </summary>
     Private Sub Application_ItemSend(Item As Object, ByRef Cancel As Boolean) Handles Application.ItemSend
-        Dim frmLocal As frmSaveMail
-
         If pSaveBeforeSend AndAlso TypeOf Item Is Outlook.MailItem Then
-            frmLocal = New frmSaveMail()
-            Try
-                frmLocal.OpenedByExplorer = False
-                With frmLocal
-                    .ShowDialog()
-                    .Dispose()
-                End With
-                frmLocal = Nothing
-            Catch ex As Exception
-                MessageBox.Show(ex.Message, pcApplication, MessageBoxButtons.OK, MessageBoxIcon.Warning)
-            End Try
+            Ribbon1.OpenFormSaveMail(False)
         End If
     End Sub
 

@@ -31,6 +31,11 @@ Public Class frmExplorer
         MyBase.OnActivated(e)
     End Sub
 
+    Protected Overrides Sub OnFormClosed(ByVal e As FormClosedEventArgs)
+        RemoveHandler _Session.Application.NewInspector, AddressOf ShowInspector
+        MyBase.OnFormClosed(e)
+    End Sub
+
     Private Sub SelectMails(ByVal sender As Object, ByVal e As EventArgs)
         _Session.Explorer.ClearSelection()
         For Each Item As ListViewItem In lvwMails.SelectedItems
