@@ -11,29 +11,16 @@ Public Class clsDomainFile
     Private _Domains As List(Of clsDomain)
 
 
-    Public Property Filename As String
-        Get
-            Return _Filename
-        End Get
-        Set(value As String)
-            _Filename = value
-        End Set
-    End Property
-
-
     ReadOnly Property ErrorMessage As String
         Get
             Return _ErrorMessage
         End Get
     End Property
 
-    Public Property Domains As List(Of clsDomain)
+    ReadOnly Property Domains As List(Of clsDomain)
         Get
             Return _Domains
         End Get
-        Set(value As List(Of clsDomain))
-            _Domains = value
-        End Set
     End Property
 
     Public Sub New(Filename As String)
@@ -50,7 +37,7 @@ Public Class clsDomainFile
         _ErrorMessage = Nothing
         _Domains = New List(Of clsDomain)
         Try
-            parser = My.Computer.FileSystem.OpenTextFieldParser(Filename, ";")
+            parser = My.Computer.FileSystem.OpenTextFieldParser(_Filename, ";")
             While Not parser.EndOfData
                 currentFields = parser.ReadFields
                 If iIndex = 0 Then

@@ -2,22 +2,15 @@ Imports System.Data.SqlClient
 
 ''' <summary>
 ''' Runs one stored procedure on SQL Server. SP_ExecuteNonQuery and SP_DataReader return 0 on
-''' success, else the procedure's return value, or -1 when the call failed (ErrorMessage says why).
+''' success, else the procedure's return value, or -1 when the call failed.
 ''' </summary>
 Public Class clsStoredProcedure
     Private Const _cReturnValue As String = "@RETURN_VALUE"
     Private _Connection As SqlConnection
     Private _Command As SqlCommand
     Private _DataReader As SqlDataReader
-    Private _ErrorMessage As String
 
     Public Property StoredProcedureName As String
-
-    ReadOnly Property ErrorMessage As String
-        Get
-            Return _ErrorMessage
-        End Get
-    End Property
 
     Public Sub New(ConnectionString As String)
         _Connection = New SqlConnection(ConnectionString)
@@ -42,7 +35,6 @@ Public Class clsStoredProcedure
             _Command.ExecuteNonQuery()
             Return GetReturnValue()
         Catch ex As Exception
-            _ErrorMessage = ex.Message
             Return -1
         Finally
             CloseConnection()
@@ -58,7 +50,6 @@ Public Class clsStoredProcedure
             _DataReader = _Command.ExecuteReader()
             Return 0
         Catch ex As Exception
-            _ErrorMessage = ex.Message
             CloseConnection()
             Return -1
         End Try
@@ -83,7 +74,6 @@ Public Class clsStoredProcedure
     End Sub
 
     Private Sub OpenCommand()
-        _ErrorMessage = Nothing
         _Command.CommandText = StoredProcedureName
         _Connection.Open()
     End Sub

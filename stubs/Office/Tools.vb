@@ -16,10 +16,7 @@ Namespace Microsoft.Office.Tools.Ribbon
     ''' </summary>
     Public MustInherit Class RibbonCollectionBase
 
-        Private ReadOnly _Factory As RibbonFactory
-
         Protected Sub New(ByVal factory As RibbonFactory)
-            _Factory = factory
         End Sub
 
         Protected Function GetRibbonContextCollection(Of T As RibbonCollectionBase)(ByVal context As Object) As T
