@@ -461,7 +461,11 @@ Public Class frmDomain
     Private Sub DeleteDomain()
         ' The list box is bound directly to _Domains, so its selected index is also the index in
         ' _Domains.
-        _Domains.RemoveAt(lboDomains.SelectedIndex)
+        Dim Index As Integer = lboDomains.SelectedIndex
+        ' The selection is cleared first. Otherwise the binding keeps the deleted position, and
+        ' binding the list again throws when it was the last entry.
+        lboDomains.SelectedIndex = -1
+        _Domains.RemoveAt(Index)
     End Sub
 
     Private Sub LoadDomainFile()

@@ -198,7 +198,7 @@ Public Class frmKonfiguration
         End If
     End Sub
 
-    Private Sub chkgetSubdirectoryBxExpression_CheckStateChanged(sender As Object, e As EventArgs) Handles chkGetSubdirectoryBxExpression.CheckStateChanged
+    Private Sub chkgetSubdirectoryBxExpression_CheckedChanged(sender As Object, e As EventArgs) Handles chkGetSubdirectoryBxExpression.CheckedChanged
         Me.gboSucheAusdruck.Enabled = Me.chkGetSubdirectoryBxExpression.Checked
     End Sub
 
@@ -615,7 +615,11 @@ Public Class frmKonfiguration
     End Sub
 
     Private Sub DeleteBereich()
-        _Bereiche.RemoveAt(Me.lboBereiche.SelectedIndex)
+        Dim Index As Integer = Me.lboBereiche.SelectedIndex
+        ' The selection is cleared first. Otherwise the binding keeps the deleted position, and
+        ' binding the list again throws when it was the last entry.
+        Me.lboBereiche.SelectedIndex = -1
+        _Bereiche.RemoveAt(Index)
     End Sub
 
     ''' <summary>

@@ -116,8 +116,16 @@ Public Class JobTests
                                             WithDialog(Of Form)(Sub() f.btnSave.PerformClick(), Sub(Box) Assert.False(File.Exists(Filename)))
                                             f.tboAusdruck.Text = "Kunde {5}"
                                             f.btnSave.PerformClick()
+
+                                            f.lboBereiche.SelectedIndex = 0
+                                            Assert.True(f.gboSucheAusdruck.Enabled)
+                                            f.lboBereiche.SelectedIndex = 1
+                                            Assert.False(f.gboSucheAusdruck.Enabled)
+                                            f.btnDelete.PerformClick()
+                                            Assert.True(f.Visible)
+                                            Assert.Equal(1, f.lboBereiche.Items.Count)
                                         End Sub)
-        Assert.Contains("Kunden;" & MailFolder & ";1;0;Kunde {5};1;0;0;", File.ReadAllLines(Filename))
+        Assert.Equal({cAreaHeader, "Kunden;" & MailFolder & ";1;0;Kunde {5};1;0;0;"}, File.ReadAllLines(Filename))
         Assert.Equal(Filename, clsFunctions.GetVBSettings(pcRegistryKeyConfiguration))
     End Sub
 
@@ -139,12 +147,14 @@ Public Class JobTests
                                      Assert.True(DomainFile.GetDomains())
                                      Assert.Equal({"kunde.example:Kunde", "lieferant.example:Lieferant"}, DomainFile.Domains.Select(Function(d) d.DomainName & ":" & d.Ordner).ToArray())
 
-                                     f.lboDomains.SelectedIndex = 0
+                                     f.lboDomains.SelectedIndex = 1
                                      f.btnDelete.PerformClick()
+                                     Assert.True(f.Visible)
+                                     Assert.Equal(1, f.lboDomains.Items.Count)
                                  End Sub)
         Assert.Equal(Filename, clsFunctions.GetVBSettings(pcRegistryKeyDomain))
         Assert.True(DomainFile.GetDomains())
-        Assert.Equal({"lieferant.example"}, DomainFile.Domains.Select(Function(d) d.DomainName).ToArray())
+        Assert.Equal({"kunde.example"}, DomainFile.Domains.Select(Function(d) d.DomainName).ToArray())
     End Sub
 
     <Fact>
