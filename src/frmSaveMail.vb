@@ -487,8 +487,8 @@ Public Class frmSaveMail
         End If
 
         ' The first mail sets both folder boxes. For later mails the e-mail folder is computed
-        ' again only when it depends on the domain. Otherwise the box keeps its text, so a folder
-        ' chosen by hand carries over to the next mail.
+        ' again only when it depends on the mail, through the domain or the area's expression.
+        ' Otherwise the box keeps its text, so a folder chosen by hand carries over to the next mail.
         If _IndexCurrentMail = 1 Then
             Me.tboOrdnerEmail.Text = GetDirectory(_WithEmailDomain, _OrdnerEmail, True)
             If _EmailWithAttachment Then
@@ -499,8 +499,8 @@ Public Class frmSaveMail
                 End If
             End If
         Else
-            If _WithEmailDomain Then
-                Me.tboOrdnerEmail.Text = GetDirectory(_WithEmailDomain, _OrdnerEmail, False)
+            If _WithEmailDomain OrElse Not String.IsNullOrEmpty(_Ausdruck) Then
+                Me.tboOrdnerEmail.Text = GetDirectory(_WithEmailDomain, _OrdnerEmail, True)
             End If
             If _EmailWithAttachment Then
                 If _WithAttachment Then

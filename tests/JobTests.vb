@@ -49,9 +49,12 @@ Public Class JobTests
     Public Sub SaveDialogFindsFoldersByExpressionAndDomainAndCreatesAMissingOne()
         Dim MailFolder As String = NewFolder()
         Directory.CreateDirectory(Path.Combine(MailFolder, "Auftrag 12345 Müller"))
+        Directory.CreateDirectory(Path.Combine(MailFolder, "Auftrag 67890 Schulz"))
         UseAreas("Aufträge;" & MailFolder & ";1;0;Auftrag {5};1;0;0;", "Kunden;" & MailFolder & ";1;1;;0;0;0;")
-        UseDomains("kunde.example;Kunde Schmidt")
-        SelectMails(NewMail("Ihr Auftrag 12345", "karla@kunde.example", #12/3/2026 8:00#))
+        UseDomains("kunde.example;Kunde Schmidt", "lieferant.example;Lieferant")
+        SelectMails(NewMail("Ihr Auftrag 12345", "karla@kunde.example", #12/3/2026 8:00#),
+                    NewMail("Lieferschein", "versand@lieferant.example", #12/3/2026 9:00#),
+                    NewMail("Rückfrage zu Auftrag 67890", "karla@kunde.example", #12/3/2026 10:00#))
 
         WithDialog(Of frmSaveMail)(Sub() Ribbon.StartSavemail(Nothing),
                                    Sub(f)
@@ -66,6 +69,14 @@ Public Class JobTests
                                        f.btnVarious.PerformClick()
                                        Assert.True(Directory.Exists(Path.Combine(MailFolder, "Kunde Schmidt")))
                                        Assert.False(f.btnVarious.Visible)
+
+                                       f.btnSkip.PerformClick()
+                                       Assert.Equal(Path.Combine(MailFolder, "Lieferant"), f.tboOrdnerEmail.Text)
+                                       f.btnVarious.PerformClick()
+                                       Assert.True(Directory.Exists(Path.Combine(MailFolder, "Lieferant")))
+                                       f.cboBereich.SelectedIndex = 0
+                                       f.btnSkip.PerformClick()
+                                       Assert.Equal(Path.Combine(MailFolder, "Auftrag 67890 Schulz"), f.tboOrdnerEmail.Text)
                                    End Sub)
     End Sub
 
