@@ -83,6 +83,10 @@ Public Class clsConfigurationFile
                         Integer.TryParse(currentFields(3), iEmailDomain)
                         Ausdruck = currentFields(4)
                         Integer.TryParse(currentFields(5), iSuchbereich)
+                        ' Eine Zeile ohne die Spalten der Anlage übernimmt nicht die Werte der Zeile davor.
+                        iSaveAnlage = 0
+                        iEmailDomainAnlage = 0
+                        OrdnerAnlage = Nothing
                     End If
                     If iSpaltenAnzahl >= 9 Then
                         Integer.TryParse(currentFields(6), iSaveAnlage)
@@ -92,7 +96,8 @@ Public Class clsConfigurationFile
                     If _Bereiche Is Nothing Then
                         _Bereiche = New List(Of clsBereich)
                     End If
-                    _Bereiche.Add(New clsBereich With {.Bereichsname = Bereichsname,
+                    ' Eine Zeile mit weniger als 6 Spalten wird übergangen.
+                    If iSpaltenAnzahl >= 6 Then _Bereiche.Add(New clsBereich With {.Bereichsname = Bereichsname,
                                                        .Ordner = Ordner,
                                                        .MusterDateiname = iMusterDateiname,
                                                        .EmailDomain = iEmailDomain,
@@ -107,15 +112,16 @@ Public Class clsConfigurationFile
                 iIndex += 1
             End While
 
-            parser.Close()
-
         Catch ex As Microsoft.VisualBasic.FileIO.MalformedLineException
             Result = False
-            _ErrorMessage = "Die Zeile % hat ein ungültiges Format".Replace(_cPlaceholder, ex.Message)
+            _ErrorMessage = "Die Zeile % hat ein ungültiges Format".Replace(_cPlaceholder, ex.LineNumber.ToString)
 
         Catch ex As Exception
             Result = False
             _ErrorMessage = ex.Message
+
+        Finally
+            parser.Close()
 
         End Try
         Return Result

@@ -59,7 +59,7 @@ Public Class clsDomainFile
 
         Catch ex As Microsoft.VisualBasic.FileIO.MalformedLineException
             Result = False
-            _ErrorMessage = "Die Zeile % hat ein ungültiges Format".Replace(_cPlaceholder, ex.Message)
+            _ErrorMessage = "Die Zeile % hat ein ungültiges Format".Replace(_cPlaceholder, ex.LineNumber.ToString)
 
         Catch ex As Exception
             Result = False

@@ -43,6 +43,16 @@ Public Class FindTests
     End Sub
 
     <Fact>
+    Public Sub ConfigurationFileRowTakesNoValuesOfTheRowBefore()
+        Dim Filename As String = Path.Combine(NewFolder(), pcConfigurationFile)
+        File.WriteAllLines(Filename, {cAreaHeader, "Anlagen;C:\Mails;1;0;;0;2;1;C:\Anlagen", "Alt;C:\Alt;2;1;;0", "Kurz;C:\Kurz"})
+        Dim ConfigurationFile As New clsConfigurationFile(Filename)
+
+        Assert.True(ConfigurationFile.GetBereiche())
+        Assert.Equal({"Anlagen 2 1 C:\Anlagen", "Alt 0 0 "}, ConfigurationFile.Bereiche.Select(Function(b) String.Join(" ", b.Bereichsname, b.SaveAnlage, b.EmailDomainAnlage, b.OrdnerAnlage)).ToArray())
+    End Sub
+
+    <Fact>
     Public Sub DomainFileWithAnotherHeaderIsRefused()
         Dim Filename As String = Path.Combine(NewFolder(), pcDomainFile)
         File.WriteAllText(Filename, "Domain;Folder" & vbCrLf & "kunde.example;Kunden" & vbCrLf)
