@@ -237,6 +237,22 @@ Public Class clsFunctions
 
 
     ''' <summary>
+    ''' A field of SaveMail.txt or EMailDomain.txt that holds ";" or a quote is put in quotes, with its
+    ''' quotes doubled, so that TextFieldParser reads it back as one field: a;b gives "a;b". Any
+    ''' other field is returned as it is.
+    ''' </summary>
+    Public Shared Function QuoteField(ByVal Field As String) As String
+
+        If Field IsNot Nothing AndAlso (Field.Contains(";") OrElse Field.Contains(Chr(34))) Then
+            Return Chr(34) & Field.Replace(Chr(34), Chr(34) & Chr(34)) & Chr(34)
+        End If
+
+        Return Field
+
+    End Function
+
+
+    ''' <summary>
     ''' Any exception counts as not existing.
     ''' </summary>
     Public Shared Function ExistsDirectory(ByVal DirectoryPath As String) As Boolean

@@ -87,7 +87,7 @@ Public Class frmDomain
     End Sub
 
     Private Sub btnSave_Click(sender As Object, e As EventArgs) Handles btnSave.Click
-        If CheckDomain() Then
+        If CheckDomain() AndAlso CheckBeforeSave() Then
             If _NewRecord Then
                 AddDomain(tboName.Text, tboUnterordner.Text)
             Else
@@ -113,6 +113,7 @@ Public Class frmDomain
 
     Private Sub btnDelete_Click(sender As Object, e As EventArgs) Handles btnDelete.Click
         If lboDomains.SelectedIndex >= 0 Then
+            If Not CheckBeforeSave() Then Exit Sub
             DeleteDomain()
 
             If SaveDomainFile() Then
@@ -390,21 +391,22 @@ Public Class frmDomain
         Try
             Dim Domain As clsDomain
 
-            Dim sw As New IO.StreamWriter(System.IO.Path.Combine(tboOrdnerDomainFile.Text, "EMailDomain.txt"))
-            If _Domains IsNot Nothing Then
-                'Kopfsatz schreiben
-                sw.WriteLine("Domänenname;Ordner")
+            'Using schließt die Datei auch, wenn das Schreiben fehlschlägt
+            Using sw As New IO.StreamWriter(System.IO.Path.Combine(tboOrdnerDomainFile.Text, "EMailDomain.txt"))
+                If _Domains IsNot Nothing Then
+                    'Kopfsatz schreiben
+                    sw.WriteLine("Domänenname;Ordner")
 
-                'EMail-Domänen als Datensätze schreiben
-                For i = 1 To _Domains.Count
-                    Domain = _Domains(i - 1)
+                    'EMail-Domänen als Datensätze schreiben
+                    For i = 1 To _Domains.Count
+                        Domain = _Domains(i - 1)
 
-                    sw.WriteLine(Domain.DomainName & ";" & Domain.Ordner)
-                Next i
-            End If
-            sw.Flush()
-            sw.Close()
-            sw = Nothing
+                        sw.WriteLine(clsFunctions.QuoteField(Domain.DomainName) & ";" & clsFunctions.QuoteField(Domain.Ordner))
+                    Next i
+                End If
+                sw.Flush()
+                sw.Close()
+            End Using
 
             clsFunctions.WriteVBSettings("Domains", IO.Path.Combine(tboOrdnerDomainFile.Text, "EMailDomain.txt"))
 

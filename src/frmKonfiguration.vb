@@ -71,15 +71,17 @@ Public Class frmKonfiguration
         Dim SaveAnlage As Integer
         Dim EmailDomainAnlage As Integer
         Dim Suchbereich As Integer
+        Dim Ausdruck As String = Nothing
 
-        If CheckBereich() = True Then
+        If CheckBereich() = True AndAlso CheckBeforeSave() = True Then
             If Me.chkEmailDomainAsSubdirectoryMail.Checked = True Then
                 EmailDomainMail = 1
             End If
             If Me.chkGetSubdirectoryBxExpression.Checked = True Then
-                ' Stays 0 when lookup by expression is off. GetSingleBereich shows 0 as the first
-                ' entry.
+                ' Both stay 0 and empty when lookup by expression is off, so GetSingleBereich shows
+                ' the option off again, and 0 as the first entry.
                 Suchbereich = CInt(Me.cboSucheIn.SelectedValue)
+                Ausdruck = Me.tboAusdruck.Text
             End If
             If Me.rdbSaveAttachmentWithEmail.Checked Then
                 SaveAnlage = 0
@@ -92,9 +94,9 @@ Public Class frmKonfiguration
                 EmailDomainAnlage = 1
             End If
             If _NewRecord Then
-                AddBereich(Me.tboName.Text, Me.tboOrdnerMail.Text, CInt(Me.cboMusterDateiname.SelectedValue), EmailDomainMail, Me.tboAusdruck.Text, Suchbereich, SaveAnlage, EmailDomainAnlage, Me.tboOrdnerAnlage.Text)
+                AddBereich(Me.tboName.Text, Me.tboOrdnerMail.Text, CInt(Me.cboMusterDateiname.SelectedValue), EmailDomainMail, Ausdruck, Suchbereich, SaveAnlage, EmailDomainAnlage, Me.tboOrdnerAnlage.Text)
             Else
-                ChangeBereich(Me.tboName.Text, Me.tboOrdnerMail.Text, CInt(Me.cboMusterDateiname.SelectedValue), EmailDomainMail, Me.tboAusdruck.Text, Suchbereich, SaveAnlage, EmailDomainAnlage, Me.tboOrdnerAnlage.Text)
+                ChangeBereich(Me.tboName.Text, Me.tboOrdnerMail.Text, CInt(Me.cboMusterDateiname.SelectedValue), EmailDomainMail, Ausdruck, Suchbereich, SaveAnlage, EmailDomainAnlage, Me.tboOrdnerAnlage.Text)
             End If
             ' Sorting relies on the default comparer of clsBereich. It runs before writing so the
             ' file is saved in sorted order.
@@ -117,6 +119,7 @@ Public Class frmKonfiguration
         ' The list box is bound directly to _Bereiche, so its index is also the position in the
         ' list.
         If Me.lboBereiche.SelectedIndex >= 0 Then
+            If CheckBeforeSave() = False Then Exit Sub
             DeleteBereich()
             If SaveConfiguration() Then
                 _AreChangesMade = True
@@ -394,7 +397,7 @@ Public Class frmKonfiguration
                 Ende = ExpressionTmp.IndexOf("}", StartIndex)
                 If Start = -1 And Ende = -1 Then
                     Stopper = True
-                ElseIf Start >= Ende Then
+                ElseIf Start >= Ende OrElse Start = -1 Then
                     _ErrorMessage = "Prüfen Sie bitte die geschweiften Klammern im Feld Ausdruck."
                     ReturnValue = False
                     Stopper = True
@@ -511,22 +514,23 @@ Public Class frmKonfiguration
         Dim row As clsBereich
 
         Try
-            ' Overwrites any existing SaveMail.txt.
-            Dim sw As New IO.StreamWriter(IO.Path.Combine(Me.tboOrdnerKonfiguration.Text, "SaveMail.txt"))
-            ' With no areas the file is left empty, without a header.
-            If _Bereiche IsNot Nothing Then
-                sw.WriteLine("Bereichsname;Ordner;Muster Dateiname;E-Mail-Domäne;Ausdruck;Suchbereich;Anlage_Speichern;E-Mail_Domäne_Anlage;Ordner_Anlage")
-                For i = 1 To _Bereiche.Count
-                    row = _Bereiche.Item(i - 1)
-                    ' Nine fields are joined unquoted, in the header's order. The reader must
-                    ' split on ';' in this same order, and Nothing is written as an empty field.
-                    sw.WriteLine(row.Bereichsname & ";" & row.Ordner & ";" & row.MusterDateiname.ToString & ";" & row.EmailDomain.ToString & ";" & row.Ausdruck & ";" & row.Suchbereich.ToString & ";" & _
-                                 row.SaveAnlage.ToString & ";" & row.EmailDomainAnlage & ";" & row.OrdnerAnlage)
-                Next
-            End If
-            sw.Flush()
-            sw.Close()
-            sw = Nothing
+            ' Overwrites any existing SaveMail.txt. Using closes the file also when a write fails.
+            Using sw As New IO.StreamWriter(IO.Path.Combine(Me.tboOrdnerKonfiguration.Text, "SaveMail.txt"))
+                ' With no areas the file is left empty, without a header.
+                If _Bereiche IsNot Nothing Then
+                    sw.WriteLine("Bereichsname;Ordner;Muster Dateiname;E-Mail-Domäne;Ausdruck;Suchbereich;Anlage_Speichern;E-Mail_Domäne_Anlage;Ordner_Anlage")
+                    For i = 1 To _Bereiche.Count
+                        row = _Bereiche.Item(i - 1)
+                        ' Nine fields are joined in the header's order. The reader splits on ';' in
+                        ' this same order, a text holding ';' or a quote is written in quotes, and
+                        ' Nothing is written as an empty field.
+                        sw.WriteLine(clsFunctions.QuoteField(row.Bereichsname) & ";" & clsFunctions.QuoteField(row.Ordner) & ";" & row.MusterDateiname.ToString & ";" & row.EmailDomain.ToString & ";" & clsFunctions.QuoteField(row.Ausdruck) & ";" & row.Suchbereich.ToString & ";" & _
+                                     row.SaveAnlage.ToString & ";" & row.EmailDomainAnlage & ";" & clsFunctions.QuoteField(row.OrdnerAnlage))
+                    Next
+                End If
+                sw.Flush()
+                sw.Close()
+            End Using
             ' Written only after the file is complete, so the next start opens this file.
             clsFunctions.WriteVBSettings("Konfiguration", IO.Path.Combine(Me.tboOrdnerKonfiguration.Text, "SaveMail.txt"))
             Return True

@@ -135,8 +135,13 @@ Public Class JobTests
                                             f.btnDelete.PerformClick()
                                             Assert.True(f.Visible)
                                             Assert.Equal(1, f.lboBereiche.Items.Count)
+                                            Assert.Equal({cAreaHeader, "Kunden;" & MailFolder & ";1;0;Kunde {5};1;0;0;"}, File.ReadAllLines(Filename))
+
+                                            f.lboBereiche.SelectedIndex = 0
+                                            f.chkGetSubdirectoryBxExpression.Checked = False
+                                            f.btnSave.PerformClick()
                                         End Sub)
-        Assert.Equal({cAreaHeader, "Kunden;" & MailFolder & ";1;0;Kunde {5};1;0;0;"}, File.ReadAllLines(Filename))
+        Assert.Equal({cAreaHeader, "Kunden;" & MailFolder & ";1;0;;0;0;0;"}, File.ReadAllLines(Filename))
         Assert.Equal(Filename, clsFunctions.GetVBSettings(pcRegistryKeyConfiguration))
     End Sub
 
