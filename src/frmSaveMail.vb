@@ -290,7 +290,7 @@ Public Class frmSaveMail
                             rdbSaveSeparateAttachments.Checked = True
                         Case Else
                             _WithAttachment = False
-                            rdbSaveSeparateAttachments.Checked = True
+                            rdbSaveAttachmentWithEmail.Checked = True
                     End Select
                     If objBereich.EmailDomainAnlage = 1 Then
                         _WithEmailDomainAttachment = True
@@ -592,7 +592,7 @@ Public Class frmSaveMail
                 If _CurrentMail.Recipients(1).DisplayType = Outlook.OlDisplayType.olUser Then
                     strEmailDomain = clsFunctions.GetEmailDomainFromEmailAddress(_CurrentMail.Recipients(1).Address)
                 ElseIf _CurrentMail.Recipients(1).DisplayType = Outlook.OlDisplayType.olRemoteUser Then
-                    strEmailDomain = clsFunctions.GetEmailDomainFromEmailAddress(_CurrentMail.SenderEmailAddress)
+                    strEmailDomain = clsFunctions.GetEmailDomainFromEmailAddress(_CurrentMail.Recipients(1).Address)
                 End If
             End If
             If Not String.IsNullOrEmpty(strEmailDomain) Then

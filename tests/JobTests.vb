@@ -48,13 +48,16 @@ Public Class JobTests
     <Fact>
     Public Sub SaveDialogFindsFoldersByExpressionAndDomainAndCreatesAMissingOne()
         Dim MailFolder As String = NewFolder()
+        Dim Order As New MailItem(Session.Application) With {.Subject = "Bestellung", .SenderName = cOwnName, .SenderEmailAddress = cOwnAddress, .SenderEmailType = "SMTP",
+                                                             .ReceivedTime = #12/3/2026 11:00#, .EntryID = Guid.NewGuid().ToString("N"), .Sent = True}
+        Order.Recipients.Add("einkauf@lieferant.example").DisplayType = OlDisplayType.olRemoteUser
         Directory.CreateDirectory(Path.Combine(MailFolder, "Auftrag 12345 Müller"))
         Directory.CreateDirectory(Path.Combine(MailFolder, "Auftrag 67890 Schulz"))
         UseAreas("Aufträge;" & MailFolder & ";1;0;Auftrag {5};1;0;0;", "Kunden;" & MailFolder & ";1;1;;0;0;0;")
         UseDomains("kunde.example;Kunde Schmidt", "lieferant.example;Lieferant")
         SelectMails(NewMail("Ihr Auftrag 12345", "karla@kunde.example", #12/3/2026 8:00#),
                     NewMail("Lieferschein", "versand@lieferant.example", #12/3/2026 9:00#),
-                    NewMail("Rückfrage zu Auftrag 67890", "karla@kunde.example", #12/3/2026 10:00#))
+                    NewMail("Rückfrage zu Auftrag 67890", "karla@kunde.example", #12/3/2026 10:00#), Order)
 
         WithDialog(Of frmSaveMail)(Sub() Ribbon.StartSavemail(Nothing),
                                    Sub(f)
@@ -77,6 +80,9 @@ Public Class JobTests
                                        f.cboBereich.SelectedIndex = 0
                                        f.btnSkip.PerformClick()
                                        Assert.Equal(Path.Combine(MailFolder, "Auftrag 67890 Schulz"), f.tboOrdnerEmail.Text)
+                                       f.cboBereich.SelectedIndex = 1
+                                       f.btnSkip.PerformClick()
+                                       Assert.Equal(Path.Combine(MailFolder, "Lieferant"), f.tboOrdnerEmail.Text)
                                    End Sub)
     End Sub
 

@@ -399,11 +399,8 @@ Namespace Microsoft.Office.Interop.Outlook
             End Get
         End Property
 
-        Public ReadOnly Property DisplayType As OlDisplayType
-            Get
-                Return OlDisplayType.olUser
-            End Get
-        End Property
+        ''' <summary>olUser, as for an address typed in; olRemoteUser stands for a contact of the address book.</summary>
+        Public Property DisplayType As OlDisplayType = OlDisplayType.olUser
 
     End Class
 
