@@ -36,7 +36,7 @@ Public Class Ribbon1
 
             explorer = Globals.ThisAddIn.Application.ActiveExplorer()
             If explorer.CurrentFolder.DefaultItemType = Outlook.OlItemType.olMailItem Or _
-              explorer.CurrentFolder.DefaultItemType = Outlook.OlItemType.olTaskItem Then
+              explorer.CurrentFolder.DefaultItemType = Outlook.OlItemType.olPostItem Then
 
                 intelliMail = True
 

@@ -108,8 +108,9 @@ Public Class frmSysteminfo
 
         For Each i As System.Net.IPAddress In System.Net.Dns.GetHostEntry(strName).AddressList
             ' Link-local IPv6 addresses are skipped. All other addresses of the host entry are
-            ' appended in the order returned.
+            ' appended in the order returned, separated by ", ".
             If Not i.IsIPv6LinkLocal Then
+                If sb.Length > 0 Then sb.Append(", ")
                 sb.Append(CType(i, Net.IPAddress).ToString)
             End If
         Next
@@ -126,11 +127,13 @@ Public Class frmSysteminfo
         Dim strDir As String = System.Reflection.Assembly.GetExecutingAssembly.GetName.CodeBase
         Dim strPrefix As String = "file:///"
 
+        ' The code base is a URL of the file, e.g. file:///C:/Programme/SaveMail/SaveMail.DLL, so its
+        ' local path gives the folder.
         If strDir.StartsWith(strPrefix, StringComparison.CurrentCultureIgnoreCase) Then
-            strDir = strDir.Substring(Len(strPrefix))
+            strDir = New Uri(strDir).LocalPath
         End If
 
-        Return strDir
+        Return IO.Path.GetDirectoryName(strDir)
     End Function
 
     Private Function GetScreenResolution() As String

@@ -9,7 +9,6 @@ Namespace Microsoft.Office.Interop.Outlook
 
     Public Enum OlItemType
         olMailItem = 0
-        olTaskItem = 3
         olPostItem = 6
     End Enum
 
