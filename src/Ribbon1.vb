@@ -27,7 +27,7 @@ Public Class Ribbon1
 
         Dim settings As String = String.Empty
         Dim OutlookVersion As Integer
-        Dim intelliMail As Boolean = False
+        Dim isMailWindow As Boolean = False
 
         OutlookVersion = clsFunctions.GetOutlookVersion()
 
@@ -38,15 +38,15 @@ Public Class Ribbon1
             If explorer.CurrentFolder.DefaultItemType = Outlook.OlItemType.olMailItem Or _
               explorer.CurrentFolder.DefaultItemType = Outlook.OlItemType.olPostItem Then
 
-                intelliMail = True
+                isMailWindow = True
 
             End If
         ElseIf String.Compare(ribbonID, "Microsoft.Outlook.Mail.Read", True) = 0 Then
-            intelliMail = True
+            isMailWindow = True
 
         End If
 
-        If intelliMail = True Then
+        If isMailWindow = True Then
             ' Only version 15 gets its own markup. Every other version, older or newer, uses
             ' Ribbon_I.xml.
             If OutlookVersion = 15 Then
@@ -179,12 +179,12 @@ Public Class Ribbon1
 
     End Sub
 
-    Friend Shared Sub OpenFormSaveMail(ByVal IntelliMail As Boolean)
+    Friend Shared Sub OpenFormSaveMail(ByVal OpenedByExplorer As Boolean)
         Dim frmLocal As frmSaveMail
 
         frmLocal = New frmSaveMail()
         Try
-            frmLocal.OpenedByExplorer = IntelliMail
+            frmLocal.OpenedByExplorer = OpenedByExplorer
             With frmLocal
                 .ShowDialog()
                 .Dispose()
