@@ -392,15 +392,15 @@ Public Class frmSaveMail
 
     Private Function GetContents(Filename As String) As Boolean
         Dim bolReturn As Boolean
-        Dim clsFile As clsConfigurationFile
-        clsFile = New clsConfigurationFile(Filename)
-        If Not clsFile.GetBereiche Then
-            MessageBox.Show(clsFile.ErrorMessage, "SaveMail", MessageBoxButtons.OK, MessageBoxIcon.Information)
+        Dim objFile As clsConfigurationFile
+        objFile = New clsConfigurationFile(Filename)
+        If Not objFile.GetBereiche Then
+            MessageBox.Show(objFile.ErrorMessage, "SaveMail", MessageBoxButtons.OK, MessageBoxIcon.Information)
         Else
-            _Bereiche = clsFile.Bereiche
+            _Bereiche = objFile.Bereiche
             bolReturn = True
         End If
-        clsFile = Nothing
+        objFile = Nothing
         Return bolReturn
     End Function
 
@@ -420,15 +420,15 @@ Public Class frmSaveMail
 
     Private Function GetDomainNamesFromFile(Filename As String) As Boolean
         Dim bolReturn As Boolean
-        Dim clsFile As clsDomainFile
-        clsFile = New clsDomainFile(Filename)
-        If Not clsFile.GetDomains Then
-            MessageBox.Show(clsFile.ErrorMessage, "SaveMail", MessageBoxButtons.OK, MessageBoxIcon.Information)
+        Dim objFile As clsDomainFile
+        objFile = New clsDomainFile(Filename)
+        If Not objFile.GetDomains Then
+            MessageBox.Show(objFile.ErrorMessage, "SaveMail", MessageBoxButtons.OK, MessageBoxIcon.Information)
         Else
-            _Domains = clsFile.Domains
+            _Domains = objFile.Domains
             bolReturn = True
         End If
-        clsFile = Nothing
+        objFile = Nothing
         Return bolReturn
     End Function
 
@@ -849,45 +849,45 @@ Public Class frmSaveMail
     ''' </summary>
     Private Function GetSubDirectoryOfExpression() As String
         Dim strReturn As String = Nothing
-        Dim objClsFE As clsFindExpression
-        Dim objClsFSD As clsFindSubdirectory
+        Dim objFindExpression As clsFindExpression
+        Dim objFindSubdirectory As clsFindSubdirectory
         Dim strScope As String = Nothing
         Try
             Dim lstAttachments As List(Of String)
-            objClsFE = New clsFindExpression
-            objClsFE.EmailSubject = _CurrentMail.Subject
-            objClsFE.EmailText = _CurrentMail.Body
-            objClsFE.Expression = _Ausdruck
-            objClsFE.Suchbereich = _Suchbereich
-            If _Suchbereich = 4 OrElse _Suchbereich = 5 Then
+            objFindExpression = New clsFindExpression
+            objFindExpression.EmailSubject = _CurrentMail.Subject
+            objFindExpression.EmailText = _CurrentMail.Body
+            objFindExpression.Expression = _Ausdruck
+            objFindExpression.Suchbereich = _Suchbereich
+            If _Suchbereich = enSuchbereich.Dateianhang OrElse _Suchbereich = enSuchbereich.BetreffAndEmailTextAndDateianhang Then
                 lstAttachments = GetListOfAttachments()
                 If lstAttachments IsNot Nothing Then
-                    objClsFE.Attachments = lstAttachments
+                    objFindExpression.Attachments = lstAttachments
                 End If
             End If
-            _FoundExpression = objClsFE.GetExpression
-            If objClsFE.CountExpressions > 1 Then
+            _FoundExpression = objFindExpression.GetExpression
+            If objFindExpression.CountExpressions > 1 Then
                 _ErrorMessage = "Es gibt mehrere Fundstellen für den Ausdruck %".Replace(_cPlaceholder, _FoundExpression) & "."
             End If
-            objClsFE = Nothing
+            objFindExpression = Nothing
             If Not String.IsNullOrEmpty(_FoundExpression) Then
-                objClsFSD = New clsFindSubdirectory(_OrdnerEmail)
-                objClsFSD.Expression = _FoundExpression
-                strReturn = objClsFSD.GetDirectoryName
-                If objClsFSD.CountDirectories > 1 Then
+                objFindSubdirectory = New clsFindSubdirectory(_OrdnerEmail)
+                objFindSubdirectory.Expression = _FoundExpression
+                strReturn = objFindSubdirectory.GetDirectoryName
+                If objFindSubdirectory.CountDirectories > 1 Then
                     _ErrorMessage = "Es gibt mehrere Unterordner für den Ausdruck %".Replace(_cPlaceholder, _FoundExpression) & "."
                 End If
             Else
                 Select Case _Suchbereich
-                    Case 1
+                    Case enSuchbereich.Betreff
                         strScope = "im Betreff nicht"
-                    Case 2
+                    Case enSuchbereich.EmailText
                         strScope = "im Text der E-Mail nicht"
-                    Case 3
+                    Case enSuchbereich.BetreffAndEmailText
                         strScope = "weder im Betreff noch im Text der E-Mail"
-                    Case 4
+                    Case enSuchbereich.Dateianhang
                         strScope = "im Dateianhang nicht"
-                    Case 5
+                    Case enSuchbereich.BetreffAndEmailTextAndDateianhang
                         strScope = "weder im Betreff, im Text der E-Mail noch im Dateianhang"
                 End Select
                 ' % receives the expression and ? the scope text. For a search area outside 1 to 5
