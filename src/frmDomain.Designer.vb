@@ -23,7 +23,7 @@ Partial Class frmDomain
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
         Me.components = New System.ComponentModel.Container()
-        Me.fdbOrdner = New System.Windows.Forms.FolderBrowserDialog()
+        Me.fbdOrdner = New System.Windows.Forms.FolderBrowserDialog()
         Me.lboDomains = New System.Windows.Forms.ListBox()
         Me.gboDomains = New System.Windows.Forms.GroupBox()
         Me.tboUnterordner = New System.Windows.Forms.TextBox()
@@ -242,7 +242,7 @@ Partial Class frmDomain
         Me.ResumeLayout(false)
 
 End Sub
-    Friend WithEvents fdbOrdner As System.Windows.Forms.FolderBrowserDialog
+    Friend WithEvents fbdOrdner As System.Windows.Forms.FolderBrowserDialog
     Friend WithEvents lboDomains As System.Windows.Forms.ListBox
     Friend WithEvents gboDomains As System.Windows.Forms.GroupBox
     Friend WithEvents tboUnterordner As System.Windows.Forms.TextBox

@@ -140,7 +140,7 @@ Public Class frmDomain
 
     'Zusatzordner von E-Mail
     Private Sub btnBrowseDirectoryMail_Click(sender As Object, e As EventArgs)
-        With fdbOrdner
+        With fbdOrdner
             .Description = "Wählen Sie bitte einen Ordner aus."
             .SelectedPath = _cDefaultDirectory
             .ShowNewFolderButton = True
@@ -153,7 +153,7 @@ Public Class frmDomain
 
     'Ordner der Datei mit den Domänenzuordnungen
     Private Sub btnBrowseConfigurationFile_Click(sender As Object, e As EventArgs) Handles btnBrowseDomainFile.Click
-        With fdbOrdner
+        With fbdOrdner
             .Description = "Wählen Sie bitte einen Ordner aus."
             .SelectedPath = _cDefaultDirectory
             .ShowNewFolderButton = True

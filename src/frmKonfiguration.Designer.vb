@@ -23,7 +23,7 @@ Partial Class frmKonfiguration
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
         Me.components = New System.ComponentModel.Container()
-        Me.fdbOrdner = New System.Windows.Forms.FolderBrowserDialog()
+        Me.fbdOrdner = New System.Windows.Forms.FolderBrowserDialog()
         Me.lboBereiche = New System.Windows.Forms.ListBox()
         Me.gboBereiche = New System.Windows.Forms.GroupBox()
         Me.cboMusterDateiname = New System.Windows.Forms.ComboBox()
@@ -49,7 +49,7 @@ Partial Class frmKonfiguration
         Me.btnBrowseDirectoryAttachment = New System.Windows.Forms.Button()
         Me.ofdKonfiguration = New System.Windows.Forms.OpenFileDialog()
         Me.gboOptionen = New System.Windows.Forms.GroupBox()
-        Me.chkGetSubdirectoryBxExpression = New System.Windows.Forms.CheckBox()
+        Me.chkGetSubdirectoryByExpression = New System.Windows.Forms.CheckBox()
         Me.chkEmailDomainAsSubdirectoryMail = New System.Windows.Forms.CheckBox()
         Me.gboSucheAusdruck = New System.Windows.Forms.GroupBox()
         Me.cboSucheIn = New System.Windows.Forms.ComboBox()
@@ -293,7 +293,7 @@ Partial Class frmKonfiguration
         '
         'gboOptionen
         '
-        Me.gboOptionen.Controls.Add(Me.chkGetSubdirectoryBxExpression)
+        Me.gboOptionen.Controls.Add(Me.chkGetSubdirectoryByExpression)
         Me.gboOptionen.Controls.Add(Me.chkEmailDomainAsSubdirectoryMail)
         Me.gboOptionen.ForeColor = System.Drawing.SystemColors.HotTrack
         Me.gboOptionen.Location = New System.Drawing.Point(358, 133)
@@ -303,16 +303,16 @@ Partial Class frmKonfiguration
         Me.gboOptionen.TabStop = False
         Me.gboOptionen.Text = "Optionen"
         '
-        'chkGetSubdirectoryBxExpression
+        'chkGetSubdirectoryByExpression
         '
-        Me.chkGetSubdirectoryBxExpression.AutoSize = True
-        Me.chkGetSubdirectoryBxExpression.ForeColor = System.Drawing.SystemColors.ControlText
-        Me.chkGetSubdirectoryBxExpression.Location = New System.Drawing.Point(10, 48)
-        Me.chkGetSubdirectoryBxExpression.Name = "chkGetSubdirectoryBxExpression"
-        Me.chkGetSubdirectoryBxExpression.Size = New System.Drawing.Size(203, 20)
-        Me.chkGetSubdirectoryBxExpression.TabIndex = 1
-        Me.chkGetSubdirectoryBxExpression.Text = "Ordner über Ausdruck suchen"
-        Me.chkGetSubdirectoryBxExpression.UseVisualStyleBackColor = True
+        Me.chkGetSubdirectoryByExpression.AutoSize = True
+        Me.chkGetSubdirectoryByExpression.ForeColor = System.Drawing.SystemColors.ControlText
+        Me.chkGetSubdirectoryByExpression.Location = New System.Drawing.Point(10, 48)
+        Me.chkGetSubdirectoryByExpression.Name = "chkGetSubdirectoryByExpression"
+        Me.chkGetSubdirectoryByExpression.Size = New System.Drawing.Size(203, 20)
+        Me.chkGetSubdirectoryByExpression.TabIndex = 1
+        Me.chkGetSubdirectoryByExpression.Text = "Ordner über Ausdruck suchen"
+        Me.chkGetSubdirectoryByExpression.UseVisualStyleBackColor = True
         '
         'chkEmailDomainAsSubdirectoryMail
         '
@@ -499,7 +499,7 @@ Partial Class frmKonfiguration
 
     End Sub
 
-    Friend WithEvents fdbOrdner As FolderBrowserDialog
+    Friend WithEvents fbdOrdner As FolderBrowserDialog
     Friend WithEvents lboBereiche As ListBox
     Friend WithEvents gboBereiche As GroupBox
     Friend WithEvents btnBrowseDirectoryMail As Button
@@ -524,7 +524,7 @@ Partial Class frmKonfiguration
     Friend WithEvents gboOptionen As GroupBox
     Friend WithEvents chkEmailDomainAsSubdirectoryMail As CheckBox
     Friend WithEvents cboMusterDateiname As ComboBox
-    Friend WithEvents chkGetSubdirectoryBxExpression As CheckBox
+    Friend WithEvents chkGetSubdirectoryByExpression As CheckBox
     Friend WithEvents gboSucheAusdruck As GroupBox
     Friend WithEvents cboSucheIn As ComboBox
     Friend WithEvents lblSucheIn As Label

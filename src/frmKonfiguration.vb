@@ -77,18 +77,18 @@ Public Class frmKonfiguration
             If Me.chkEmailDomainAsSubdirectoryMail.Checked = True Then
                 EmailDomainMail = 1
             End If
-            If Me.chkGetSubdirectoryBxExpression.Checked = True Then
+            If Me.chkGetSubdirectoryByExpression.Checked = True Then
                 ' Both stay 0 and empty when lookup by expression is off, so GetSingleBereich shows
                 ' the option off again, and 0 as the first entry.
                 Suchbereich = CInt(Me.cboSucheIn.SelectedValue)
                 Ausdruck = Me.tboAusdruck.Text
             End If
             If Me.rdbSaveAttachmentWithEmail.Checked Then
-                SaveAnlage = 0
+                SaveAnlage = enOptionAnlage.MitEmail
             ElseIf Me.rdbSaveOnlyAttachment.Checked Then
-                SaveAnlage = 1
+                SaveAnlage = enOptionAnlage.NurAnlage
             Else
-                SaveAnlage = 2
+                SaveAnlage = enOptionAnlage.AnlageSeparat
             End If
             If Me.chkEmailDomainAsSubdirectoryAttachment.Checked = True Then
                 EmailDomainAnlage = 1
@@ -140,7 +140,7 @@ Public Class frmKonfiguration
     End Sub
 
     Private Sub btnBrowseDirectoryMail_Click(sender As Object, e As EventArgs) Handles btnBrowseDirectoryMail.Click
-        With Me.fdbOrdner
+        With Me.fbdOrdner
             .Description = "Wählen Sie bitte einen Ordner aus."
             ' The dialog always starts at C:\, not at the folder already entered.
             .SelectedPath = _cDefaultDirectory
@@ -152,7 +152,7 @@ Public Class frmKonfiguration
     End Sub
 
     Private Sub btnBrowseDirectoryAttachment_Click(sender As Object, e As EventArgs) Handles btnBrowseDirectoryAttachment.Click
-        With Me.fdbOrdner
+        With Me.fbdOrdner
             .Description = "Wählen Sie bitte einen Ordner für die Anlagen aus."
             .SelectedPath = _cDefaultDirectory
             .ShowNewFolderButton = True
@@ -163,7 +163,7 @@ Public Class frmKonfiguration
     End Sub
 
     Private Sub btnBrowseConfigurationFile_Click(sender As Object, e As EventArgs) Handles btnBrowseConfigurationFile.Click
-        With Me.fdbOrdner
+        With Me.fbdOrdner
             .Description = "Wählen Sie bitte einen Ordner aus."
             .SelectedPath = _cDefaultDirectory
             .ShowNewFolderButton = True
@@ -201,8 +201,8 @@ Public Class frmKonfiguration
         End If
     End Sub
 
-    Private Sub chkgetSubdirectoryBxExpression_CheckedChanged(sender As Object, e As EventArgs) Handles chkGetSubdirectoryBxExpression.CheckedChanged
-        Me.gboSucheAusdruck.Enabled = Me.chkGetSubdirectoryBxExpression.Checked
+    Private Sub chkGetSubdirectoryByExpression_CheckedChanged(sender As Object, e As EventArgs) Handles chkGetSubdirectoryByExpression.CheckedChanged
+        Me.gboSucheAusdruck.Enabled = Me.chkGetSubdirectoryByExpression.Checked
     End Sub
 
     Private Sub rdbSaveAttachmentWithEmail_CheckedChanged(sender As Object, e As EventArgs) Handles rdbSaveAttachmentWithEmail.CheckedChanged
@@ -358,10 +358,10 @@ Public Class frmKonfiguration
     ''' </summary>
     Private Function CheckSucheAusdruck() As Boolean
         _ErrorMessage = Nothing
-        If Me.chkEmailDomainAsSubdirectoryMail.Checked And Me.chkGetSubdirectoryBxExpression.Checked Then
+        If Me.chkEmailDomainAsSubdirectoryMail.Checked And Me.chkGetSubdirectoryByExpression.Checked Then
             _ErrorMessage = "Die beiden markierten Optionen widersprechen sich. Wählen Sie bitte entweder keine oder nur eine Option."
         Else
-            If Me.chkGetSubdirectoryBxExpression.Checked Then
+            If Me.chkGetSubdirectoryByExpression.Checked Then
                 If CheckAusdruck() Then
                     Return True
                 End If
@@ -462,11 +462,11 @@ Public Class frmKonfiguration
     ''' </summary>
     Private Sub GetSuchbereicheEmail()
         If _SuchbereicheEmail Is Nothing Then _SuchbereicheEmail = New List(Of clsSuchbereich)
-        _SuchbereicheEmail.Add(New clsSuchbereich() With {.ID = 1, .SuchbereichEmail = _cSuchbereich1})
-        _SuchbereicheEmail.Add(New clsSuchbereich() With {.ID = 2, .SuchbereichEmail = _cSuchbereich2})
-        _SuchbereicheEmail.Add(New clsSuchbereich() With {.ID = 3, .SuchbereichEmail = _cSuchbereich3})
-        _SuchbereicheEmail.Add(New clsSuchbereich() With {.ID = 4, .SuchbereichEmail = _cSuchbereich4})
-        _SuchbereicheEmail.Add(New clsSuchbereich() With {.ID = 5, .SuchbereichEmail = _cSuchbereich5})
+        _SuchbereicheEmail.Add(New clsSuchbereich() With {.ID = enSuchbereich.Betreff, .SuchbereichEmail = _cSuchbereich1})
+        _SuchbereicheEmail.Add(New clsSuchbereich() With {.ID = enSuchbereich.EmailText, .SuchbereichEmail = _cSuchbereich2})
+        _SuchbereicheEmail.Add(New clsSuchbereich() With {.ID = enSuchbereich.BetreffAndEmailText, .SuchbereichEmail = _cSuchbereich3})
+        _SuchbereicheEmail.Add(New clsSuchbereich() With {.ID = enSuchbereich.Dateianhang, .SuchbereichEmail = _cSuchbereich4})
+        _SuchbereicheEmail.Add(New clsSuchbereich() With {.ID = enSuchbereich.BetreffAndEmailTextAndDateianhang, .SuchbereichEmail = _cSuchbereich5})
     End Sub
 
     ''' <summary>
@@ -553,10 +553,10 @@ Public Class frmKonfiguration
         End If
         ' The checkbox is not stored. It is derived from a non-empty expression.
         If String.IsNullOrEmpty(row.Ausdruck) = False Then
-            Me.chkGetSubdirectoryBxExpression.Checked = True
+            Me.chkGetSubdirectoryByExpression.Checked = True
             Me.tboAusdruck.Text = row.Ausdruck
         Else
-            Me.chkGetSubdirectoryBxExpression.Checked = False
+            Me.chkGetSubdirectoryByExpression.Checked = False
             Me.tboAusdruck.Text = Nothing
         End If
         If row.Suchbereich > 0 Then
@@ -566,11 +566,11 @@ Public Class frmKonfiguration
         End If
         ' Unknown codes fall back to saving attachments with the e-mail.
         Select Case row.SaveAnlage
-            Case 0
+            Case enOptionAnlage.MitEmail
                 Me.rdbSaveAttachmentWithEmail.Checked = True
-            Case 1
+            Case enOptionAnlage.NurAnlage
                 Me.rdbSaveOnlyAttachment.Checked = True
-            Case 2
+            Case enOptionAnlage.AnlageSeparat
                 Me.rdbSaveSeparateAttachments.Checked = True
             Case Else
                 Me.rdbSaveAttachmentWithEmail.Checked = True
@@ -598,7 +598,7 @@ Public Class frmKonfiguration
         ' Index 0 is the default pattern with ID 1.
         Me.cboMusterDateiname.SelectedIndex = 0
         Me.chkEmailDomainAsSubdirectoryMail.Checked = False
-        Me.chkGetSubdirectoryBxExpression.Checked = False
+        Me.chkGetSubdirectoryByExpression.Checked = False
         Me.tboAusdruck.Text = Nothing
         Me.lboBereiche.SelectedIndex = -1
         Me.rdbSaveAttachmentWithEmail.Checked = True

@@ -128,7 +128,7 @@ Public Class JobTests
                                             f.tboOrdnerKonfiguration.Text = ConfigurationFolder
                                             f.tboName.Text = "Kunden"
                                             f.tboOrdnerMail.Text = MailFolder
-                                            f.chkGetSubdirectoryBxExpression.Checked = True
+                                            f.chkGetSubdirectoryByExpression.Checked = True
                                             f.tboAusdruck.Text = "Kunde {5"
                                             WithDialog(Of Form)(Sub() f.btnSave.PerformClick(), Sub(Box) Assert.False(File.Exists(Filename)))
                                             f.tboAusdruck.Text = "Kunde {5}"
@@ -144,7 +144,7 @@ Public Class JobTests
                                             Assert.Equal({cAreaHeader, "Kunden;" & MailFolder & ";1;0;Kunde {5};1;0;0;"}, File.ReadAllLines(Filename))
 
                                             f.lboBereiche.SelectedIndex = 0
-                                            f.chkGetSubdirectoryBxExpression.Checked = False
+                                            f.chkGetSubdirectoryByExpression.Checked = False
                                             f.btnSave.PerformClick()
                                         End Sub)
         Assert.Equal({cAreaHeader, "Kunden;" & MailFolder & ";1;0;;0;0;0;"}, File.ReadAllLines(Filename))
