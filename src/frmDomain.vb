@@ -152,7 +152,7 @@ Public Class frmDomain
     End Sub
 
     'Ordner der Datei mit den Domänenzuordnungen
-    Private Sub btnBrowseConfigurationFile_Click(sender As Object, e As EventArgs) Handles btnBrowseDomainFile.Click
+    Private Sub btnBrowseDomainFile_Click(sender As Object, e As EventArgs) Handles btnBrowseDomainFile.Click
         With fbdOrdner
             .Description = "Wählen Sie bitte einen Ordner aus."
             .SelectedPath = _cDefaultDirectory
@@ -169,7 +169,7 @@ Public Class frmDomain
         End With
     End Sub
 
-    Private Sub lboBereiche_SelectedIndexChanged(sender As Object, e As EventArgs) Handles lboDomains.SelectedIndexChanged
+    Private Sub lboDomains_SelectedIndexChanged(sender As Object, e As EventArgs) Handles lboDomains.SelectedIndexChanged
         If Not _StillInitializing Then
             With lboDomains
                 If .Items.Count > 0 AndAlso .SelectedIndex >= 0 Then
