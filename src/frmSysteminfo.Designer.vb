@@ -37,7 +37,7 @@ Partial Class frmSysteminfo
     Me.lblBetriebssystem = New System.Windows.Forms.Label()
     Me.tboSystemDirectory = New System.Windows.Forms.TextBox()
     Me.lblSystemDirectory = New System.Windows.Forms.Label()
-    Me.gpoAnwendung = New System.Windows.Forms.GroupBox()
+    Me.gboAnwendung = New System.Windows.Forms.GroupBox()
     Me.tboAppDirectory = New System.Windows.Forms.TextBox()
     Me.tboAppName = New System.Windows.Forms.TextBox()
     Me.btnOK = New System.Windows.Forms.Button()
@@ -52,7 +52,7 @@ Partial Class frmSysteminfo
     Me.lblStatus = New System.Windows.Forms.Label()
     Me.tboOutlookVersion = New System.Windows.Forms.TextBox()
     Me.lblOutlookVersion = New System.Windows.Forms.Label()
-    Me.gpoPC = New System.Windows.Forms.GroupBox()
+    Me.gboPC = New System.Windows.Forms.GroupBox()
     Me.tboProcessorID = New System.Windows.Forms.TextBox()
     Me.tboMacAddress = New System.Windows.Forms.TextBox()
     Me.tboIPAdresse = New System.Windows.Forms.TextBox()
@@ -71,9 +71,9 @@ Partial Class frmSysteminfo
     lblMacAddress = New System.Windows.Forms.Label()
     lblProcessorID = New System.Windows.Forms.Label()
     Me.gboBetriebssystem.SuspendLayout()
-    Me.gpoAnwendung.SuspendLayout()
+    Me.gboAnwendung.SuspendLayout()
     Me.gboOutlook.SuspendLayout()
-    Me.gpoPC.SuspendLayout()
+    Me.gboPC.SuspendLayout()
     Me.gboUser.SuspendLayout()
     Me.SuspendLayout()
     '
@@ -280,21 +280,21 @@ Partial Class frmSysteminfo
     Me.lblSystemDirectory.TabIndex = 4
     Me.lblSystemDirectory.Text = "System-Verzeichnis"
     '
-    'gpoAnwendung
+    'gboAnwendung
     '
-    Me.gpoAnwendung.Controls.Add(Me.tboAppDirectory)
-    Me.gpoAnwendung.Controls.Add(lblAppDirectory)
-    Me.gpoAnwendung.Controls.Add(Me.tboAppName)
-    Me.gpoAnwendung.Controls.Add(lblAppName)
-    Me.gpoAnwendung.ForeColor = System.Drawing.SystemColors.HotTrack
-    Me.gpoAnwendung.Location = New System.Drawing.Point(15, 570)
-    Me.gpoAnwendung.Margin = New System.Windows.Forms.Padding(4)
-    Me.gpoAnwendung.Name = "gpoAnwendung"
-    Me.gpoAnwendung.Padding = New System.Windows.Forms.Padding(4)
-    Me.gpoAnwendung.Size = New System.Drawing.Size(612, 95)
-    Me.gpoAnwendung.TabIndex = 3
-    Me.gpoAnwendung.TabStop = False
-    Me.gpoAnwendung.Text = "Anwendung"
+    Me.gboAnwendung.Controls.Add(Me.tboAppDirectory)
+    Me.gboAnwendung.Controls.Add(lblAppDirectory)
+    Me.gboAnwendung.Controls.Add(Me.tboAppName)
+    Me.gboAnwendung.Controls.Add(lblAppName)
+    Me.gboAnwendung.ForeColor = System.Drawing.SystemColors.HotTrack
+    Me.gboAnwendung.Location = New System.Drawing.Point(15, 570)
+    Me.gboAnwendung.Margin = New System.Windows.Forms.Padding(4)
+    Me.gboAnwendung.Name = "gboAnwendung"
+    Me.gboAnwendung.Padding = New System.Windows.Forms.Padding(4)
+    Me.gboAnwendung.Size = New System.Drawing.Size(612, 95)
+    Me.gboAnwendung.TabIndex = 3
+    Me.gboAnwendung.TabStop = False
+    Me.gboAnwendung.Text = "Anwendung"
     '
     'tboAppDirectory
     '
@@ -453,27 +453,27 @@ Partial Class frmSysteminfo
     Me.lblOutlookVersion.TabIndex = 0
     Me.lblOutlookVersion.Text = "Version"
     '
-    'gpoPC
+    'gboPC
     '
-    Me.gpoPC.Controls.Add(Me.tboProcessorID)
-    Me.gpoPC.Controls.Add(lblProcessorID)
-    Me.gpoPC.Controls.Add(Me.tboMacAddress)
-    Me.gpoPC.Controls.Add(lblMacAddress)
-    Me.gpoPC.Controls.Add(Me.tboIPAdresse)
-    Me.gpoPC.Controls.Add(lblIPAdresse)
-    Me.gpoPC.Controls.Add(Me.tboScreenResolution)
-    Me.gpoPC.Controls.Add(lblScreenResolution)
-    Me.gpoPC.Controls.Add(Me.tboMachineName)
-    Me.gpoPC.Controls.Add(lblMachineName)
-    Me.gpoPC.ForeColor = System.Drawing.SystemColors.HotTrack
-    Me.gpoPC.Location = New System.Drawing.Point(16, 15)
-    Me.gpoPC.Margin = New System.Windows.Forms.Padding(4)
-    Me.gpoPC.Name = "gpoPC"
-    Me.gpoPC.Padding = New System.Windows.Forms.Padding(4)
-    Me.gpoPC.Size = New System.Drawing.Size(611, 181)
-    Me.gpoPC.TabIndex = 0
-    Me.gpoPC.TabStop = False
-    Me.gpoPC.Text = "PC"
+    Me.gboPC.Controls.Add(Me.tboProcessorID)
+    Me.gboPC.Controls.Add(lblProcessorID)
+    Me.gboPC.Controls.Add(Me.tboMacAddress)
+    Me.gboPC.Controls.Add(lblMacAddress)
+    Me.gboPC.Controls.Add(Me.tboIPAdresse)
+    Me.gboPC.Controls.Add(lblIPAdresse)
+    Me.gboPC.Controls.Add(Me.tboScreenResolution)
+    Me.gboPC.Controls.Add(lblScreenResolution)
+    Me.gboPC.Controls.Add(Me.tboMachineName)
+    Me.gboPC.Controls.Add(lblMachineName)
+    Me.gboPC.ForeColor = System.Drawing.SystemColors.HotTrack
+    Me.gboPC.Location = New System.Drawing.Point(16, 15)
+    Me.gboPC.Margin = New System.Windows.Forms.Padding(4)
+    Me.gboPC.Name = "gboPC"
+    Me.gboPC.Padding = New System.Windows.Forms.Padding(4)
+    Me.gboPC.Size = New System.Drawing.Size(611, 181)
+    Me.gboPC.TabIndex = 0
+    Me.gboPC.TabStop = False
+    Me.gboPC.Text = "PC"
     '
     'tboProcessorID
     '
@@ -568,10 +568,10 @@ Partial Class frmSysteminfo
     Me.BackColor = System.Drawing.SystemColors.ControlLightLight
     Me.ClientSize = New System.Drawing.Size(643, 830)
     Me.Controls.Add(Me.gboUser)
-    Me.Controls.Add(Me.gpoPC)
+    Me.Controls.Add(Me.gboPC)
     Me.Controls.Add(Me.gboOutlook)
     Me.Controls.Add(Me.btnOK)
-    Me.Controls.Add(Me.gpoAnwendung)
+    Me.Controls.Add(Me.gboAnwendung)
     Me.Controls.Add(Me.gboBetriebssystem)
     Me.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
     Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.FixedDialog
@@ -584,12 +584,12 @@ Partial Class frmSysteminfo
     Me.Text = "Syteminformationen"
     Me.gboBetriebssystem.ResumeLayout(False)
     Me.gboBetriebssystem.PerformLayout()
-    Me.gpoAnwendung.ResumeLayout(False)
-    Me.gpoAnwendung.PerformLayout()
+    Me.gboAnwendung.ResumeLayout(False)
+    Me.gboAnwendung.PerformLayout()
     Me.gboOutlook.ResumeLayout(False)
     Me.gboOutlook.PerformLayout()
-    Me.gpoPC.ResumeLayout(False)
-    Me.gpoPC.PerformLayout()
+    Me.gboPC.ResumeLayout(False)
+    Me.gboPC.PerformLayout()
     Me.gboUser.ResumeLayout(False)
     Me.gboUser.PerformLayout()
     Me.ResumeLayout(False)
@@ -598,7 +598,7 @@ Partial Class frmSysteminfo
     Friend WithEvents gboBetriebssystem As System.Windows.Forms.GroupBox
     Friend WithEvents tboSystemDirectory As System.Windows.Forms.TextBox
     Friend WithEvents lblSystemDirectory As System.Windows.Forms.Label
-    Friend WithEvents gpoAnwendung As System.Windows.Forms.GroupBox
+    Friend WithEvents gboAnwendung As System.Windows.Forms.GroupBox
     Friend WithEvents btnOK As System.Windows.Forms.Button
     Friend WithEvents tboBetriebssystem As System.Windows.Forms.TextBox
     Friend WithEvents lblBetriebssystem As System.Windows.Forms.Label
@@ -613,7 +613,7 @@ Partial Class frmSysteminfo
     Friend WithEvents lblStatus As Label
     Friend WithEvents tboExchangeServerName As TextBox
     Friend WithEvents lblExchangeServerName As Label
-    Friend WithEvents gpoPC As GroupBox
+    Friend WithEvents gboPC As GroupBox
     Friend WithEvents tboMachineName As TextBox
     Friend WithEvents tboAppName As TextBox
     Friend WithEvents tboAppDirectory As TextBox

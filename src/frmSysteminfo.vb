@@ -14,12 +14,12 @@ Public Class frmSysteminfo
         ' one message is shown.
         Try
             Dim strBetriebssystem As String, strSP As String
-            Dim clsInfoOutlook As New clsInfoOutlook
+            Dim objInfoOutlook As New clsInfoOutlook
 
             ' PC
             mMachineName = GetMachineName()
             tboMachineName.Text = mMachineName
-            tboIPAdresse.Text = GetIPAddress().ToString()
+            tboIPAdresse.Text = GetIPAddress()
             tboScreenResolution.Text = GetScreenResolution()
             tboMacAddress.Text = clsFunctions.GetFirstMacAddress()
             tboProcessorID.Text = clsFunctions.GetFirstProcessorID()
@@ -35,11 +35,11 @@ Public Class frmSysteminfo
             tboVersion.Text = GetInfoOperatingSystem("Version")
 
             ' Outlook
-            tboOutlookVersion.Text = clsInfoOutlook.OutlookVersion
-            tboOutlookStatus.Text = clsInfoOutlook.ConnectionMode
-            tboExchangeServerName.Text = clsInfoOutlook.ExchangeServerName
-            tboProfile.Text = clsInfoOutlook.Profile
-            tboDefaultStore.Text = clsInfoOutlook.DefaultStore
+            tboOutlookVersion.Text = objInfoOutlook.OutlookVersion
+            tboOutlookStatus.Text = objInfoOutlook.ConnectionMode
+            tboExchangeServerName.Text = objInfoOutlook.ExchangeServerName
+            tboProfile.Text = objInfoOutlook.Profile
+            tboDefaultStore.Text = objInfoOutlook.DefaultStore
 
             ' Programm
             tboAppName.Text = GetAppName()
@@ -106,12 +106,12 @@ Public Class frmSysteminfo
         Dim sb As New System.Text.StringBuilder
         strName = My.Computer.Name
 
-        For Each i As System.Net.IPAddress In System.Net.Dns.GetHostEntry(strName).AddressList
+        For Each Address As System.Net.IPAddress In System.Net.Dns.GetHostEntry(strName).AddressList
             ' Link-local IPv6 addresses are skipped. All other addresses of the host entry are
             ' appended in the order returned, separated by ", ".
-            If Not i.IsIPv6LinkLocal Then
+            If Not Address.IsIPv6LinkLocal Then
                 If sb.Length > 0 Then sb.Append(", ")
-                sb.Append(CType(i, Net.IPAddress).ToString)
+                sb.Append(Address.ToString)
             End If
         Next
         GetIPAddress = sb.ToString
